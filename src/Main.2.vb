@@ -51,7 +51,7 @@ Partial Public Class Main
         Application.Exit()
     End Sub
 
-    Private Sub MSComm1_OnComm() 'Ereignis Kommunikation kommt an vom MSComm
+    Private Sub MSComm1_OnComm() Handles MSComm1.OnComm 'Ereignis Kommunikation kommt an vom MSComm
         Dim ch As String, t As Integer
         Dim str As String, n As Integer, i As Integer
         Select Case MSComm1.CommEvent

@@ -153,7 +153,7 @@ Partial Public Class Main
         Dim CanSendData As String = ""
         ' Only bytes 0 to 7 are sent, one character per byte value.
         For ln As Integer = 0 To 7
-            CanSendData += Chr$(SendByte(ln))
+            CanSendData += Chr(SendByte(ln))
         Next
         UARTSend(CanSendData)
 
@@ -164,7 +164,7 @@ Partial Public Class Main
         If iRSize <= &H40 Then
             CanSendData = ""
             For ln As Integer = 0 To iRSize - 1
-                CanSendData += Chr$(CInt(Me.Tab4_ND(ln).Value))
+                CanSendData += Chr(CInt(Me.Tab4_ND(ln).Value))
             Next
             UARTSend(CanSendData)
         End If
