@@ -78,7 +78,7 @@ Partial Public Class Main
         If N_Add.Value >= 1024 And N_Add.Value < 3072 Then
             'write data to extended telegram
             Dim i3 As Integer = 0
-            Do While i3 < DataStrBuf.Length - 4
+            Do While i3 <= DataStrBuf.Length - 4
                 UAddress = N_Add.Value + i3
                 UByte = (UAddress \ 256) Or 32     'Block 2 für beliebige Daten
                 DataStr = Chr(UByte)
