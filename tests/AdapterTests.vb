@@ -1,12 +1,16 @@
 'Jobs of shared/JOBS.md in the adapter mode: the adapter is played on /tmp/canfd-adapter.
 Public Class AdapterTests
 
-    'Pins auslesen with the adapter's reply; waits until the job has set the pins.
-    Private Sub ReadPins(ByVal answer As String)
+    'Pins auslesen with the adapter's reply, in one or more pieces; waits until the job has set the pins.
+    Private Sub ReadPins(ByVal ParamArray pieces As String())
         SetPins(False)
         Click(F.B_LesPins)
         Assert.Equal("41 00", Sent(2))
-        Reply(answer)
+        Reply(pieces(0))
+        For Each piece In pieces.Skip(1)
+            Threading.Thread.Sleep(300)
+            Reply(piece)
+        Next
         WaitUntil(Function() PinsTicked().Contains(True))
     End Sub
 
@@ -48,13 +52,7 @@ Public Class AdapterTests
 
     <Fact>
     Public Sub Job04_BytesFromThePortReachTheWaitingJobEvenInPieces()
-        SetPins(False)
-        Click(F.B_LesPins)
-        Assert.Equal("41 00", Sent(2))
-        Reply("0A")
-        Threading.Thread.Sleep(300)
-        Reply("75")
-        WaitUntil(Function() PinsTicked().Contains(True))
+        ReadPins("0A", "75")
         Assert.Equal({False, True, False, True, True, False, True, False, True, True, True, False}, PinsTicked())
     End Sub
 
