@@ -100,13 +100,17 @@ Public Class AdapterTests
         Assert.Equal("40 01", Sent(2))
     End Sub
 
-    <Fact>
-    Public Sub Job08_ReadMcpReadsOneByteAnAddress()
+    Private Sub ReadMcp(ByVal address As Integer, ByVal count As Integer)
         Ui(Sub()
-               F.N_Add.Value = &HFF
-               F.N_Anz.Value = 2
+               F.N_Add.Value = address
+               F.N_Anz.Value = count
            End Sub)
         Click(F.B_read)
+    End Sub
+
+    <Fact>
+    Public Sub Job08_ReadMcpReadsOneByteAnAddress()
+        ReadMcp(&HFF, 2)
         Assert.Equal("30 FF", Sent(2))
         Reply("AB")
         Assert.Equal("31 00", Sent(2))
@@ -116,11 +120,7 @@ Public Class AdapterTests
 
     <Fact>
     Public Sub Job08_ReadMcpReadsBlocksOf4From400ToBFFOnly()
-        Ui(Sub()
-               F.N_Add.Value = &H400
-               F.N_Anz.Value = 2
-           End Sub)
-        Click(F.B_read)
+        ReadMcp(&H400, 2)
         Assert.Equal("34 00", Sent(2))
         Reply("01 02 03 04")
         Assert.Equal("34 04", Sent(2))
@@ -128,11 +128,7 @@ Public Class AdapterTests
         WaitUntil(Function() F.T_read.Text.EndsWith("407: 08" & vbCrLf))
         Assert.Equal("400: 01|401: 02|402: 03|403: 04|404: 05|405: 06|406: 07|407: 08|", Ui(Function() F.T_read.Text.Replace(vbCrLf, "|")))
         For Each address In {&H3FF, &HC00}
-            Ui(Sub()
-                   F.N_Add.Value = address
-                   F.N_Anz.Value = 1
-               End Sub)
-            Click(F.B_read)
+            ReadMcp(address, 1)
             Assert.Equal((&H30 + address \ 256).ToString("X2") & " " & (address Mod 256).ToString("X2"), Sent(2))
             Reply("5A")
             WaitUntil(Function() F.T_read.Text = address.ToString("X3") & ": 5A" & vbCrLf)
