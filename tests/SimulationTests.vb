@@ -4,6 +4,7 @@ Public Class SimulationTests
     'Pins auslesen with the reply typed into Sim-Receive; waits until the job has changed the pins from ticked.
     Private Sub ReadPinsWithSimReply(ByVal typed As String, ByVal ticked As Boolean)
         SetPins(ticked)
+        Ui(Sub() F.T_SimRcv.Clear())
         Click(F.B_LesPins)
         Assert.Equal("Es werden 2Bytes Empfang erwartet. Bytes über Sim-Receive senden!", Message())
         WaitUntil(Function() F.T_SimRcv.Text = "00,00")
