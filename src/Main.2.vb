@@ -221,9 +221,9 @@ Partial Public Class Main
         If (input2 And 64) = 64 Then Ch_Rsel4.Checked = True Else Ch_Rsel4.Checked = False
         If (input2 And 128) = 128 Then Ch_Rsel8.Checked = True Else Ch_Rsel8.Checked = False
         If (input1 And 1) = 1 Then Ch_Rsof.Checked = True Else Ch_Rsof.Checked = False
-        If (input1 And 2) = 2 Then Ch_Rint.Checked = True Else Ch_Rint.Checked = False
-        If (input1 And 4) = 4 Then Ch_Rint0.Checked = True Else Ch_Rint0.Checked = False
-        If (input1 And 8) = 8 Then Ch_Rint1.Checked = True Else Ch_Rint1.Checked = False
+        If (input1 And 2) = 2 Then Ch_Rint0.Checked = True Else Ch_Rint0.Checked = False
+        If (input1 And 4) = 4 Then Ch_Rint1.Checked = True Else Ch_Rint1.Checked = False
+        If (input1 And 8) = 8 Then Ch_Rint.Checked = True Else Ch_Rint.Checked = False
 
     End Sub
 

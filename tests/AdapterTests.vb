@@ -53,7 +53,7 @@ Public Class AdapterTests
     <Fact>
     Public Sub Job04_BytesFromThePortReachTheWaitingJobEvenInPieces()
         ReadPins("0A", "75")
-        Assert.Equal({False, True, False, True, True, False, True, False, True, True, True, False}, PinsTicked())
+        Assert.Equal({False, True, True, False, True, False, True, False, True, True, True, False}, PinsTicked())
     End Sub
 
     <Fact>
@@ -79,7 +79,7 @@ Public Class AdapterTests
     <Fact>
     Public Sub Job06_ReadPinsTicksThePinsOfTheReply()
         ReadPins("05 8A")
-        Assert.Equal({True, False, True, False, False, True, False, True, False, False, False, True}, PinsTicked())
+        Assert.Equal({True, False, False, True, False, True, False, True, False, False, False, True}, PinsTicked())
     End Sub
 
     <Fact>

@@ -24,7 +24,7 @@ Public Class SimulationTests
     <Fact>
     Public Sub Job03_SimReceiveGivesTheTypedBytesAsTheReply()
         ReadPinsWithSimReply("05,8A", False)
-        Assert.Equal({True, False, True, False, False, True, False, True, False, False, False, True}, PinsTicked())
+        Assert.Equal({True, False, False, True, False, True, False, True, False, False, False, True}, PinsTicked())
     End Sub
 
     <Fact>
