@@ -132,9 +132,18 @@ Partial Public Class Main
         SendByte(0) = CInt(CLng(Me.Tab4_Nid.Value) And &HFF)
         SendByte(1) = CInt((CLng(Me.Tab4_Nid.Value) >> 8) And &H7)
         SendByte(2) = &H0
-        ' Bit 11 of the ID goes to bit 5 of byte 3. Example: ID &H9A5 gives byte 0 = &HA5, byte 1
+        ' Bit 11 of a base ID goes to bit 5 of byte 3. Example: ID &H9A5 gives byte 0 = &HA5, byte 1
         ' = &H01, byte 3 = &H20.
         SendByte(3) = CInt((CLng(Me.Tab4_Nid.Value) >> 6) And &H20)
+        ' An extended ID (29 bits) sends its bits 18 to 28 in the places of ID bits 0 to 10 and
+        ' its bits 0 to 17 from bit 3 of byte 1 to bit 4 of byte 3. Example: ID &H18FEF100 gives
+        ' bytes 0 to 3 = &H3F, &H06, &H88, &H17.
+        If Me.Tab4_RExtID.Checked = True Then
+            SendByte(0) = CInt((CLng(Me.Tab4_Nid.Value) >> 18) And &HFF)
+            SendByte(1) = CInt(((CLng(Me.Tab4_Nid.Value) >> 26) And &H7) Or ((CLng(Me.Tab4_Nid.Value) << 3) And &HF8))
+            SendByte(2) = CInt((CLng(Me.Tab4_Nid.Value) >> 5) And &HFF)
+            SendByte(3) = CInt((CLng(Me.Tab4_Nid.Value) >> 13) And &H1F)
+        End If
 
         SendByte(4) = CInt(Me.Tab4_Ndlc.Value)
 

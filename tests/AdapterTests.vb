@@ -358,16 +358,24 @@ Public Class AdapterTests
     End Sub
 
     <Fact>
-    Public Sub Job19_SendMessageSetsIdBit11AndTheFlags()
+    Public Sub Job19_SendMessageSetsIdBit11TheExtendedIdAndTheFlags()
         Ui(Sub()
-               F.Tab4_RExtID.Checked = True
+               F.Tab4_RBaseID.Checked = True
                F.Tab4_RRemFrm.Checked = True
                F.Tab4_RCANFD.Checked = True
                F.Tab4_Nid.Value = &H9A5
                F.Tab4_Ndlc.Value = 3
            End Sub)
         Click(F.Tab4_BTmit)
-        Assert.Equal("A5 01 00 20 F3 00 00 00", Sent(8))
+        Assert.Equal("A5 01 00 20 E3 00 00 00", Sent(8))
+        Reply("01")
+        Sent(1) 'the first job has ended once it sent the one data byte asked for
+        Ui(Sub()
+               F.Tab4_RExtID.Checked = True
+               F.Tab4_Nid.Value = &H18FEF100
+           End Sub)
+        Click(F.Tab4_BTmit)
+        Assert.Equal("3F 06 88 17 F3 00 00 00", Sent(8))
         Reply("00")
         Assert.Equal("", SentAfter())
     End Sub
