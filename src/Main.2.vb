@@ -151,7 +151,7 @@ Partial Public Class Main
         End If
     End Sub
 
-    Private Function WaitForUARTReturn(ByVal anz As Integer) As String 'wartet auf anz Zeichen wieder aus dem Inputstr
+    Private Function WaitForUARTReturn(ByVal anz As Integer, Optional ByVal job As Button = Nothing) As String 'wartet auf anz Zeichen wieder aus dem Inputstr
         Dim str As String
         Dim s As String
         Dim i As Integer
@@ -169,11 +169,16 @@ Partial Public Class Main
             s = Mid(s, 2)
             T_SimRcv.Text = s
         End If
-        ' Returns only once anz characters are buffered. DoEvents lets MSComm1_OnComm or a
-        ' B_SimRcv click run and append to Inputstr meanwhile.
-        While Inputstr.Length < anz
+        ' Returns once anz characters are buffered or the form is closed. DoEvents lets
+        ' MSComm1_OnComm or a B_SimRcv click run and append to Inputstr meanwhile. A connected
+        ' adapter gets 2 seconds to reply to a command; a job that waits for frames waits while
+        ' its button reads "Stop ...". Characters that did not come read as zero bytes.
+        Dim limit As Date = Now.AddSeconds(2)
+        While Inputstr.Length < anz And Not IsDisposed And If(job Is Nothing, Not connected Or Now < limit, job.Text.StartsWith("Stop"))
             Application.DoEvents()
         End While
+        If Inputstr.Length < anz And job Is Nothing And Not IsDisposed Then MsgBox("Keine Antwort vom Gerät - fehlende Bytes gelten als 00")
+        Inputstr = Inputstr.PadRight(anz, Chr(0))
         ' Takes exactly anz characters and leaves any extra in Inputstr for the next call.
         str = Mid(Inputstr, 1, anz)
         Inputstr = Mid(Inputstr, anz + 1)

@@ -264,7 +264,8 @@ Partial Public Class Main
             Next
             ack = False
             While (Tab1_BTrace.Text = "Stop Trace" And Not ack)
-                TB_Value = WaitForUARTReturn(16)
+                TB_Value = WaitForUARTReturn(16, Tab1_BTrace)
+                If Tab1_BTrace.Text <> "Stop Trace" Or IsDisposed Then Exit While
                 ack = True
                 For cnt As Integer = 1 To 16
                     If Asc(Mid(TB_Value, cnt, 1)) > 0 Then ack = False
@@ -415,7 +416,8 @@ Partial Public Class Main
             Next
             ack = False
             While (Tab2_BTrace.Text = "Stop Trace" And Not ack)
-                Byte_Value = WaitForUARTReturn(16)
+                Byte_Value = WaitForUARTReturn(16, Tab2_BTrace)
+                If Tab2_BTrace.Text <> "Stop Trace" Or IsDisposed Then Exit While
                 ack = True
                 For cnt As Integer = 1 To 16
                     If Asc(Mid(Byte_Value, cnt, 1)) > 0 Then ack = False

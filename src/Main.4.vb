@@ -21,7 +21,8 @@ Partial Public Class Main
             ' Recording ends when the button text is no longer "Stop Protokoll" or when a timeout
             ' occurs.
             Do While Tab3_BStartStop.Text = "Stop Protokoll" And TimeOutFlag = False  'Im Start-Stop Protokoll Betrieb
-                lReturnsB = WaitForUARTReturn(3)         'Auf Frame warten
+                lReturnsB = WaitForUARTReturn(3, Tab3_BStartStop)         'Auf Frame warten
+                If Tab3_BStartStop.Text <> "Stop Protokoll" Or IsDisposed Then Exit Do
                 ' Three zero bytes count as a timeout, which the message below reports as the key
                 ' press on the device.
                 TimeOutFlag = True
@@ -67,7 +68,7 @@ Partial Public Class Main
                     Else
                         ' Not a header: drop one byte and try again, so the reader shifts until it
                         ' lines up with the next header.
-                        lReturnsB = WaitForUARTReturn(1)
+                        lReturnsB = WaitForUARTReturn(1, Tab3_BStartStop)
                     End If
                 Else
                     Tab3_BStartStop.Text = "Start Protokoll"

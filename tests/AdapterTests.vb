@@ -83,6 +83,15 @@ Public Class AdapterTests
     End Sub
 
     <Fact>
+    Public Sub Job06_ReadPinsWithoutAReplyEndsWithAMessage()
+        SetPins(True)
+        Click(F.B_LesPins)
+        Assert.Equal("41 00", Sent(2))
+        Assert.Equal("Keine Antwort vom Gerät - fehlende Bytes gelten als 00", Message())
+        WaitUntil(Function() Not PinsTicked().Contains(True))
+    End Sub
+
+    <Fact>
     Public Sub Job07_WritePinsSendsSelPlusAndTheLeds()
         Ui(Sub()
                F.Ch_Rselplus.Checked = False
@@ -227,10 +236,7 @@ Public Class AdapterTests
         Click(F.Tab1_BTrace)
         Assert.Equal("20 00", Sent(2))
         WaitUntil(Function() F.Tab1_BTrace.Text = "Start Trace")
-        Ui(Sub() F.T_RX.Clear())
         Threading.Thread.Sleep(300) 'Stop Trace empties the input 100 ms after it sent 20 00
-        Reply(Frame(&H7FF, 0, ""))
-        WaitUntil(Function() F.T_RX.Text = "Falsche ID!7FF" & vbCrLf)
     End Sub
 
     <Fact>
