@@ -300,6 +300,8 @@ Partial Public Class Main
                             g.DrawLine(stift, b.Width - 1, PB_ypos(0) + 1, b.Width - 1, PB_ypos_neu + 1)
                         End If
                         Tab1_PB(0).Image = copy
+                        g.Dispose()
+                        b.Dispose()
                         PB_ypos(0) = PB_ypos_neu
                         DLC(0) = DLC_neu
                         For cnt As Integer = 1 To 8
@@ -324,6 +326,8 @@ Partial Public Class Main
                                 g.DrawLine(stift, b.Width - 1, PB_ypos(cnt) + 1, b.Width - 1, PB_ypos_neu + 1)
                             End If
                             Tab1_PB(cnt).Image = copy
+                            g.Dispose()
+                            b.Dispose()
                             PB_ypos(cnt) = PB_ypos_neu
                             DLC(cnt) = B_Value
                         Next
@@ -464,6 +468,8 @@ Partial Public Class Main
                             g.DrawLine(stift, b.Width - 1, PB_ypos + 1, b.Width - 1, PB_ypos_neu + 1)
                         End If
                         Tab2_PB.Image = copy
+                        g.Dispose()
+                        b.Dispose()
                         PB_ypos = PB_ypos_neu
                         DLC = Daten
                         SetMark = False
