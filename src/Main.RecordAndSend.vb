@@ -46,7 +46,7 @@ Partial Public Class Main
                         xBRS = CInt(((BC1 And &H40) / &H40))                 'BRS-Bit
                         xRTR = CInt(((BC1 And &H20) / &H20))                 'RTR-Bit
                         xIDE = CInt(((BC1 And &H10) / &H10))                 'IDE-Bit
-                        xDLC = CInt((BC1 And &HF))                           'DLC-Bit
+                        xDLC = BC1 And &HF                                   'DLC-Bit
 
                         Found = False   'Werte in tabelle suchen
                         For ll = 0 To Tab3_List.Rows.Count - 1
@@ -170,7 +170,7 @@ Partial Public Class Main
         Dim ReturnsC As String = WaitForUARTReturn(1)
         ' The adapter replies with the number of data bytes it expects. Only up to 64 (&H40) are
         ' sent, which is the number of data fields.
-        Dim iRSize As Integer = CInt(Asc(Mid$(ReturnsC, 1, 1)))
+        Dim iRSize As Integer = Asc(Mid$(ReturnsC, 1, 1))
         If iRSize <= &H40 Then
             CanSendData = ""
             For ln As Integer = 0 To iRSize - 1

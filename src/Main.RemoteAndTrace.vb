@@ -58,7 +58,6 @@ Partial Public Class Main
         Dim lines() As String = WriteText.Split(CChar(vbLf))
         Dim line As String
         Dim line_conv As String
-        Dim features As String
         For Each line In lines
             line_conv = ""
             For j As Integer = 1 To line.Length
@@ -70,8 +69,7 @@ Partial Public Class Main
                 If line_conv.Length > 2 Then
                     line_conv = Mid(line_conv, line_conv.Length - 1, 2)
                 End If
-                features = "&H" & line_conv
-                Buf_byte = Chr(CInt(features))
+                Buf_byte = Chr(CInt("&H" & line_conv))
                 DataStrBuf = DataStrBuf & Buf_byte
             End If
         Next
@@ -170,7 +168,7 @@ Partial Public Class Main
         Tab1_LB(0) = New Label
         Tab1_LB(0).Text = "D" + vbCrLf + "L" + vbCrLf + "C"
         Tab1_LB(0).Left = 3
-        Tab1_LB(0).Top = CInt(72)
+        Tab1_LB(0).Top = 72
         Tab1_LB(0).Width = 10
         Tab1_LB(0).Height = 40
         TabSID.Controls.Add(Tab1_LB(0))
@@ -181,7 +179,7 @@ Partial Public Class Main
         Tab1_TB(0).Text = "00"
         Tab1_TB(0).Font = New System.Drawing.Font("Microsoft Sans Serif", 15)
         Tab1_TB(0).Left = 24
-        Tab1_TB(0).Top = CInt(75)
+        Tab1_TB(0).Top = 75
         TabSID.Controls.Add(Tab1_TB(0))
 
         Tab1_PB(0) = New PictureBox
@@ -189,7 +187,7 @@ Partial Public Class Main
         Tab1_PB(0).Width = TabSID.Width - 80
         Tab1_PB(0).Height = 52
         Tab1_PB(0).Left = 69
-        Tab1_PB(0).Top = CInt(64)
+        Tab1_PB(0).Top = 64
         Tab1_PB(0).BackColor = Color.White
         Tab1_PB(0).Image = New Bitmap(Tab1_PB(0).Width, Tab1_PB(0).Height)
         TabSID.Controls.Add(Tab1_PB(0))
