@@ -198,7 +198,7 @@ Partial Public Class Main
 
     End Sub
 
-#Region "Tab4-Buttons"
+#Region "Tab0-Buttons"
 
     Private Sub Tab0_BLesPins_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles B_LesPins.Click
         Dim str As String
