@@ -1,4 +1,4 @@
-'Jobs of shared/JOBS.md in the adapter mode: the adapter is played on /tmp/canfd-adapter.
+'What a user can do, in the adapter mode: the adapter is played on /tmp/canfd-adapter.
 Public Class AdapterTests
 
     'Pins auslesen with the adapter's reply, in one or more pieces; waits until the job has set the pins.
@@ -45,19 +45,19 @@ Public Class AdapterTests
     End Sub
 
     <Fact>
-    Public Sub Job01_StartsConnectedToTheOnlyPort()
+    Public Sub StartsConnectedToTheOnlyPort()
         Assert.Equal("CAN-FD Sniffer - an /dev/ttyS0", Ui(Function() F.Text))
         Assert.False(Ui(Function() F.T_SimRcv.Visible Or F.B_SimRcv.Visible Or F.L_SimRcv.Visible))
     End Sub
 
     <Fact>
-    Public Sub Job04_BytesFromThePortReachTheWaitingJobEvenInPieces()
+    Public Sub BytesFromThePortReachTheWaitingJobEvenInPieces()
         ReadPins("0A", "75")
         Assert.Equal({False, True, True, False, True, False, True, False, True, True, True, False}, PinsTicked())
     End Sub
 
     <Fact>
-    Public Sub Job05_LogsShowWhatWasSentAndReceivedAndClearEmptiesThem()
+    Public Sub LogsShowWhatWasSentAndReceivedAndClearEmptiesThem()
         Ui(Sub()
                F.Ch_TxProt.Checked = True
                F.Ch_RxProt.Checked = True
@@ -77,13 +77,13 @@ Public Class AdapterTests
     End Sub
 
     <Fact>
-    Public Sub Job06_ReadPinsTicksThePinsOfTheReply()
+    Public Sub ReadPinsTicksThePinsOfTheReply()
         ReadPins("05 8A")
         Assert.Equal({True, False, False, True, False, True, False, True, False, False, False, True}, PinsTicked())
     End Sub
 
     <Fact>
-    Public Sub Job06_ReadPinsWithoutAReplyEndsWithAMessage()
+    Public Sub ReadPinsWithoutAReplyEndsWithAMessage()
         SetPins(True)
         Click(F.B_LesPins)
         Assert.Equal("41 00", Sent(2))
@@ -92,7 +92,7 @@ Public Class AdapterTests
     End Sub
 
     <Fact>
-    Public Sub Job07_WritePinsSendsSelPlusAndTheLeds()
+    Public Sub WritePinsSendsSelPlusAndTheLeds()
         Ui(Sub()
                F.Ch_Rselplus.Checked = False
                F.Ch_Rledr.Checked = True
@@ -118,7 +118,7 @@ Public Class AdapterTests
     End Sub
 
     <Fact>
-    Public Sub Job08_ReadMcpReadsOneByteAnAddress()
+    Public Sub ReadMcpReadsOneByteAnAddress()
         ReadMcp(&HFF, 2)
         Assert.Equal("30 FF", Sent(2))
         Reply("AB")
@@ -128,7 +128,7 @@ Public Class AdapterTests
     End Sub
 
     <Fact>
-    Public Sub Job08_ReadMcpReadsBlocksOf4From400ToBFFOnly()
+    Public Sub ReadMcpReadsBlocksOf4From400ToBFFOnly()
         ReadMcp(&H400, 2)
         Assert.Equal("34 00", Sent(2))
         Reply("01 02 03 04")
@@ -145,7 +145,7 @@ Public Class AdapterTests
     End Sub
 
     <Fact>
-    Public Sub Job09_WriteMcpWritesEachLineToTheNextAddress()
+    Public Sub WriteMcpWritesEachLineToTheNextAddress()
         Ui(Sub()
                F.N_Add.Value = &HFE
                F.T_write.Text = "11" & vbCrLf & vbCrLf & "0x22" & vbCrLf & "133"
@@ -155,7 +155,7 @@ Public Class AdapterTests
     End Sub
 
     <Fact>
-    Public Sub Job09_WriteMcpWritesEveryWholeBlockOf4From400ToBFF()
+    Public Sub WriteMcpWritesEveryWholeBlockOf4From400ToBFF()
         Ui(Sub()
                F.N_Add.Value = &H400
                F.T_write.Text = "11" & vbCrLf & "22" & vbCrLf & "33" & vbCrLf & "44" & vbCrLf & "55" & vbCrLf & "66" & vbCrLf & "77" & vbCrLf & "88"
@@ -166,13 +166,13 @@ Public Class AdapterTests
     End Sub
 
     <Fact>
-    Public Sub Job10_ResetMcpSends0000()
+    Public Sub ResetMcpSends0000()
         Click(F.B_reset)
         Assert.Equal("00 00", Sent(2))
     End Sub
 
     <Fact>
-    Public Sub Job11_ReadBaudRatesShowsBothRates()
+    Public Sub ReadBaudRatesShowsBothRates()
         Click(F.Tab0_Breadbaud)
         Dim registers As String() = "1F 1F 7E 00 00 07 1E 00".Split(" "c)
         For i As Integer = 0 To 7
@@ -183,7 +183,7 @@ Public Class AdapterTests
     End Sub
 
     <Fact>
-    Public Sub Job12_SetBaudRatesSendsTheChosenRatesOr250And1000()
+    Public Sub SetBaudRatesSendsTheChosenRatesOr250And1000()
         Ui(Sub()
                F.Tab0_Cbsbaud.SelectedItem = "500"
                F.Tab0_Cfdbaud.SelectedItem = "5000"
@@ -203,13 +203,13 @@ Public Class AdapterTests
     End Sub
 
     <Fact>
-    Public Sub Job13_FixBaudRatesSends0200()
+    Public Sub FixBaudRatesSends0200()
         Click(F.Tab0_Bfixbaud)
         Assert.Equal("02 00", Sent(2))
     End Sub
 
     <Fact>
-    Public Sub Job14_TraceSidShowsFramesOfTheTracedIdUntilTheKey()
+    Public Sub TraceSidShowsFramesOfTheTracedIdUntilTheKey()
         TraceId(&H20)
         Click(F.Tab1_BAlarmReset)
         Dim tb As TextBox() = Field(Of TextBox())("Tab1_TB").Take(9).ToArray()
@@ -230,7 +230,7 @@ Public Class AdapterTests
     End Sub
 
     <Fact>
-    Public Sub Job14_StopTraceSends2000()
+    Public Sub StopTraceSends2000()
         StartTrace(F.Tab1_BTrace)
         Threading.Thread.Sleep(300) 'as a user, who can't click before the trace waits for frames
         Click(F.Tab1_BTrace)
@@ -240,7 +240,7 @@ Public Class AdapterTests
     End Sub
 
     <Fact>
-    Public Sub Job14_TraceTakesBit11OfTheIdFromByte4()
+    Public Sub TraceTakesBit11OfTheIdFromByte4()
         TraceId(&H923)
         StartTrace(F.Tab1_BTrace)
         Ui(Sub() F.T_RX.Clear())
@@ -252,7 +252,7 @@ Public Class AdapterTests
     End Sub
 
     <Fact>
-    Public Sub Job15_ChangeIdSendsItAndBothTracesFollow()
+    Public Sub ChangeIdSendsItAndBothTracesFollow()
         Ui(Sub() F.Tab1_NID.Value = &H123)
         Click(F.Tab1_BIDchange)
         Assert.Equal("01 23", Sent(2))
@@ -268,7 +268,7 @@ Public Class AdapterTests
     End Sub
 
     <Fact>
-    Public Sub Job16_ClearAlarmResetAndMarker()
+    Public Sub ClearAlarmResetAndMarker()
         TraceId(&H20)
         Dim tb As TextBox() = Field(Of TextBox())("Tab1_TB").Take(9).ToArray()
         Dim pb As PictureBox() = Field(Of PictureBox())("Tab1_PB")
@@ -303,7 +303,7 @@ Public Class AdapterTests
     End Sub
 
     <Fact>
-    Public Sub Job17_TraceBitSequenceShowsTheValueOfTheNamedBits()
+    Public Sub TraceBitSequenceShowsTheValueOfTheNamedBits()
         Ui(Sub() F.Tab2_NID.Value = &H20)
         Click(F.Tab2_BIDchange)
         Assert.Equal("00 20", Sent(2))
@@ -326,7 +326,7 @@ Public Class AdapterTests
     End Sub
 
     <Fact>
-    Public Sub Job18_RecordAllCountsEachHeaderUntilThreeZeroBytes()
+    Public Sub RecordAllCountsEachHeaderUntilThreeZeroBytes()
         Click(F.Tab3_BClear)
         Click(F.Tab3_BStartStop)
         WaitUntil(Function() F.Tab3_BStartStop.Text = "Stop Protokoll")
@@ -341,7 +341,7 @@ Public Class AdapterTests
     End Sub
 
     <Fact>
-    Public Sub Job19_SendMessageSendsTheHeaderThenTheDataFieldsAsked()
+    Public Sub SendMessageSendsTheHeaderThenTheDataFieldsAsked()
         Dim nd As NumericUpDown() = Field(Of NumericUpDown())("Tab4_ND")
         Ui(Sub()
                F.Tab4_RBaseID.Checked = True
@@ -364,7 +364,7 @@ Public Class AdapterTests
     End Sub
 
     <Fact>
-    Public Sub Job19_SendMessageSetsIdBit11TheExtendedIdAndTheFlags()
+    Public Sub SendMessageSetsIdBit11TheExtendedIdAndTheFlags()
         Ui(Sub()
                F.Tab4_RBaseID.Checked = True
                F.Tab4_RRemFrm.Checked = True
@@ -395,7 +395,7 @@ Public Class AdapterTests
     End Function
 
     <Fact>
-    Public Sub Job20_SendMessageFormShowsTheFieldsAndIdRangeChosen()
+    Public Sub SendMessageFormShowsTheFieldsAndIdRangeChosen()
         Ui(Sub()
                F.TabControl.SelectedTab = F.TabTmit
                F.Tab4_RCAN20.Checked = True
@@ -415,7 +415,7 @@ Public Class AdapterTests
     End Sub
 
     <Fact>
-    Public Sub Job20_DlcCodesGiveTheDataFieldsOfCan20AndCanFd()
+    Public Sub DlcCodesGiveTheDataFieldsOfCan20AndCanFd()
         Ui(Sub()
                F.TabControl.SelectedTab = F.TabTmit
                F.Tab4_RDatFrm.Checked = True

@@ -1,8 +1,8 @@
-'Job 21, in a run of its own since it ends the form that the other tests share.
+'Closing the window, in a run of its own since it ends the form that the other tests share.
 Public Class ClosingTests
 
     <Fact>
-    Public Sub Job21_ClosingTheWindowClosesThePortAndEndsTheProgram()
+    Public Sub ClosingTheWindowClosesThePortAndEndsTheProgram()
         Dim port As MSCommLib.MSComm = Field(Of MSCommLib.MSComm)("_MSComm1")
         Assert.True(port.PortOpen)
         'neither a trace that was stopped nor one still waiting for frames keeps the program alive

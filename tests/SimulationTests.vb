@@ -1,4 +1,4 @@
-'Jobs of shared/JOBS.md in the simulation mode: no serial port, replies typed into Sim-Receive.
+'What a user can do, in the simulation mode: no serial port, replies typed into Sim-Receive.
 Public Class SimulationTests
 
     'Pins auslesen with the reply typed into Sim-Receive; waits until the job has changed the pins from ticked.
@@ -14,7 +14,7 @@ Public Class SimulationTests
     End Sub
 
     <Fact>
-    Public Sub Job02_StartsInSimulationModeAndAsksForTheReply()
+    Public Sub StartsInSimulationModeAndAsksForTheReply()
         Assert.Equal("CAN-FD Sniffer - Simulationsmodus", Ui(Function() F.Text))
         Assert.True(Ui(Function() F.T_SimRcv.Visible And F.B_SimRcv.Visible And F.L_SimRcv.Visible))
         ReadPinsWithSimReply("00,00", True)
@@ -22,13 +22,13 @@ Public Class SimulationTests
     End Sub
 
     <Fact>
-    Public Sub Job03_SimReceiveGivesTheTypedBytesAsTheReply()
+    Public Sub SimReceiveGivesTheTypedBytesAsTheReply()
         ReadPinsWithSimReply("05,8A", False)
         Assert.Equal({True, False, False, True, False, True, False, True, False, False, False, True}, PinsTicked())
     End Sub
 
     <Fact>
-    Public Sub Job03_SimReceiveDropsNonHexKeepsTwoDigitsAndSkipsEmptyParts()
+    Public Sub SimReceiveDropsNonHexKeepsTwoDigitsAndSkipsEmptyParts()
         Ui(Sub()
                F.Ch_RxProt.Checked = True
                F.T_RX.Clear()
